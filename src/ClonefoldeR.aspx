@@ -1,4 +1,4 @@
-<%@ Page Language="VB" AutoEventWireup="False" CodeFile="ClonefoldeR.aspx.vb" 
+<%@ Page Language="VB" AutoEventWireup="False" CodeBehind="ClonefoldeR.aspx.vb" 
     Inherits="passwords_shared_clonefolder" EnableViewState="true" EnableEventValidation="true" ValidateRequest="true" ViewStateEncryptionMode="Always" Culture="auto" UICulture="auto" %>
 
 <!DOCTYPE html>
