@@ -62,8 +62,7 @@ Namespace Telerik.Web.UI
         Public Property SelectedIndex As Integer
 
         Protected Overrides Sub RenderContents(writer As HtmlTextWriter)
-            Dim views = Controls.OfType(Of RadPageView)().ToList()
-            If SelectedIndex >= 0 AndAlso SelectedIndex < views.Count Then views(SelectedIndex).RenderControl(writer)
+            Controls.OfType(Of RadPageView)().ElementAtOrDefault(SelectedIndex)?.RenderControl(writer)
         End Sub
     End Class
 
